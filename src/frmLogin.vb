@@ -62,12 +62,12 @@ Public Class frmLogin
         If chkRememberPwd.Checked Then SetKeyValue("Software\JalviDex\CyleTec", "BSAcPwd", strPassword)
 
         Me.Hide()
-        If (frmSendSMSInstance Is Nothing) Then
-            frmSendSMSInstance = New frmSendSMS
+        If (frmWAMsgInstance Is Nothing) Then
+            frmWAMsgInstance = New frmSendWA
         End If
 
-        frmSendSMSInstance.Show()
-        frmSendSMSInstance.BringToFront()
+        frmWAMsgInstance.Show()
+        frmWAMsgInstance.BringToFront()
 
     End Sub
 

@@ -881,10 +881,12 @@ L1:
         lblErrorMsg.Visible = True
         lblErrorMsg.Text = "Trying to Stop submission. Application may not respond for few seconds..."
         Me.Update()
-        ' Join blocks the UI until the worker next tests blnWorking. That waits for the current
-        ' send, any pause and any open prompt.
+        ' Waits until the worker next tests blnWorking: after the current send, any pause and any
+        ' open prompt. Messages are pumped meanwhile, so the worker's Invoke calls still reach the form.
         blnWorking = False
-        bsThread.Join()
+        Do Until bsThread.Join(100)
+            System.Windows.Forms.Application.DoEvents()
+        Loop
         btnSubmit.Enabled = True
         btnStop.Enabled = False
         lblErrorMsg.Visible = False
@@ -994,10 +996,9 @@ L1:
                 strResp = Await WAProAPI.APIMethods.SendMediaMessageAsync(strMobileNo, sendMdiaJson)
 
             End If
-            ' Milliseconds is the component only, not the total: a 2.5-second call logs 500.
-            strDuration = (Now() - dtStartProc).Milliseconds.ToString()
+            strDuration = (Now() - dtStartProc).TotalMilliseconds.ToString()
         Catch ex As Exception
-            strDuration = (Now() - dtStartProc).Milliseconds.ToString()
+            strDuration = (Now() - dtStartProc).TotalMilliseconds.ToString()
             LogError("frmSendWA - SubmitWAMsg total duration " + strDuration + " Milliseconds." + ex.Message & vbCrLf & ex.StackTrace)
             ReportError()
             strResp = New WAProAPI.TxnRespWithSendMessageDtls()
