@@ -75,6 +75,7 @@ Public Class HostWindow
             Grid.Invoke(Sub() Sheet_ColorChanged(intRow, intCol))
         ElseIf intRow <= Grid.RowCount And intCol <= Grid.ColumnCount Then
             Grid(intCol - 1, intRow - 1).Style.BackColor = If(Sheet.Cells(intRow, intCol).Interior.ColorIndex = 4, Color.Lime, Color.Empty)
+            Grid.InvalidateCell(intCol - 1, intRow - 1)
         End If
     End Sub
 
