@@ -141,7 +141,7 @@ L1:
         Me.Cursor = Cursors.WaitCursor
 
         Dim strRootURL As String = IIf(LCase(strHostName).Contains("cyletec.co.in"), "https://", "http://")
-        strURL = strRootURL & strHostName & "/smsaspx?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&Pwd=" & HttpUtility.UrlEncode(txtPassword.Text)
+        strURL = strRootURL & strHostName & "/sms.aspx?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&Pwd=" & HttpUtility.UrlEncode(txtPassword.Text)
         Dim response As WebResponse = System.Net.WebRequest.Create(New System.Uri(strURL)).GetResponse
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream)
         Dim sHPage As String = sr.ReadToEnd
@@ -184,6 +184,7 @@ L1:
     End Sub
 
     Private Sub btnPurchaseOnline_Click(sender As Object, e As EventArgs) Handles btnPurchaseOnline.Click
+        System.Diagnostics.Process.Start("http://" & strHostName)
     End Sub
 
     Private Sub picLogo_Click(sender As Object, e As EventArgs) Handles picLogo.Click

@@ -91,6 +91,8 @@ End Class
 Module Program
     <STAThread>
     Sub Main(args As String())
+        ' As on Windows, an add-in's unhandled error shows the exception dialog; Mono would end the host.
+        AddHandler Application.ThreadException, Sub(sender, e) Call New ThreadExceptionDialog(e.Exception).ShowDialog()
         Application.Run(New HostWindow(args(0)))
     End Sub
 End Module
