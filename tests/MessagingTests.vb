@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The send form against the messaging API stand-in (jobs 10 to 17) and the refusals and failures
+''' The send form against the messaging API stand-in (jobs 10 to 18) and the refusals and failures
 ''' those jobs rest on. Every submission waits the form's own 20-second pause before its first send.
 ''' </summary>
 Public Class MessagingTests
@@ -193,6 +193,18 @@ Public Class MessagingTests
             form.btnConnect.PerformClick()
             Assert.Equal(2, images.Count)
             Assert.Equal("C&onnected to Messaging API", form.btnConnect.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RestartServiceAsksTheAPIForANewSession()
+        Using s As New Session(linked:=False)
+            Dim form As frmSendWA = s.SendForm()
+            Dim qrCode = Function() Newtonsoft.Json.Linq.JObject.Parse(New Net.WebClient().DownloadString(s.ApiUrl & "qrCode"))("data").ToString()
+            Dim strBefore As String = qrCode()
+            form.btnRestartService.Visible = True
+            form.btnRestartService.PerformClick()
+            Assert.NotEqual(strBefore, qrCode())
         End Using
     End Sub
 
