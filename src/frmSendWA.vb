@@ -489,6 +489,7 @@ L1:
                 End If
                 ' An empty typed or selected list stops here, before any thread starts.
                 If strUserSelectedMobileNos = vbNullString And strUserSelectedMobileNos = "" Then
+                    lblErrorMsg.Visible = True
                     lblErrorMsg.Text = "No Connects Entered or Selected..."
                     Exit Sub
                 End If
@@ -884,7 +885,7 @@ L1:
         ' Waits until the worker next tests blnWorking: after the current send, any pause and any
         ' open prompt. Messages are pumped meanwhile, so the worker's Invoke calls still reach the form.
         blnWorking = False
-        Do Until bsThread.Join(100)
+        Do Until bsThread Is Nothing OrElse bsThread.Join(100)
             System.Windows.Forms.Application.DoEvents()
         Loop
         btnSubmit.Enabled = True

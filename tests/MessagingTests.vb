@@ -282,6 +282,15 @@ Public Class MessagingTests
             s.Expect(s.Reply(DialogResult.OK))
             form.btnSubmit.PerformClick()
             Assert.StartsWith("Please remove variables (excel field reference) From MsgText.", s.Seen.Last())
+            form.btnStop.PerformClick()
+            Assert.True(form.btnSubmit.Enabled)
+
+            form.txtMobileNos.Text = ""
+            form.optFromUserEntered.Checked = True
+            form.txtMsgText.Text = "Hello"
+            form.btnSubmit.PerformClick()
+            Assert.True(form.lblErrorMsg.Visible)
+            Assert.Equal("No Connects Entered or Selected...", form.lblErrorMsg.Text)
             form.Dispose()
 
             form = s.SendForm()
