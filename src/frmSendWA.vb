@@ -351,7 +351,7 @@ L0:
         Exit Function
 L1:
         ' Error 91 marks the reference as wrong and goes on with the next one. The flag stays set
-        ' for later rows; only blnIgnoreWrongColRef stops repeat prompts.
+        ' for later rows of the run; only blnIgnoreWrongColRef stops repeat prompts.
         If Err.Number = 91 Then
             blnWrongColRefDetected = True
             Resume Next
@@ -517,6 +517,7 @@ L2:
         intValidNosCount = 0
         intSubmitNosCount = 0
         blnIgnoreWrongColRef = False
+        blnWrongColRefDetected = False
 
         ' The maximum counts every row in the span, blank ones included.
         ProgressBar1.Maximum = intNosColEndRow - intNosColStartRow + 1
@@ -821,6 +822,7 @@ L1:
         ' Preview uses the same row-range and fill logic as Submit but sends nothing. It runs on
         ' the UI thread.
         blnIgnoreWrongColRef = False
+        blnWrongColRefDetected = False
         intMobileNoColNo = XlColStrToNum(cboMobileColNo.Text)
         If optSubmitToAll.Checked Then
             If chkColHeaders.Checked Then

@@ -300,6 +300,11 @@ Public Class MessagingTests
             form.optSubmitToAll.Checked = True
             form.btnPreview.PerformClick()
             Assert.Equal("Wrong Column Reference Detected, Continue with Preview?", s.Seen.Last())
+            Dim intSeen As Integer = s.Seen.Count
+            form.txtMsgText.Text = "Dear _#A#_"
+            s.Expect(s.Reply(DialogResult.OK))
+            form.btnPreview.PerformClick()
+            Assert.Equal({"Preview SMS"}, s.Seen.Skip(intSeen))
             form.Dispose()
 
             form = AllNumbersOfColumnB(s, "Hello")
