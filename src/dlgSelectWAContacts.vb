@@ -84,6 +84,7 @@ Public Class dlgSelectWAContacts
             ' With no match this scrolls back to the previously highlighted row.
             dgvContacts.FirstDisplayedScrollingRowIndex = SearchRowIndex
         End If
+        dgvContacts.Invalidate()
     End Sub
 
     Private Sub txtPhoneNo_TextChanged(sender As Object, e As EventArgs) Handles txtPhoneNo.TextChanged
@@ -106,6 +107,7 @@ Public Class dlgSelectWAContacts
             Next
             dgvContacts.FirstDisplayedScrollingRowIndex = SearchRowIndex
         End If
+        dgvContacts.Invalidate()
     End Sub
 
 
