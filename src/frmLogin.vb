@@ -88,12 +88,13 @@ Public Class frmLogin
         End If
         Me.Cursor = Cursors.WaitCursor
 
-        Dim strRootURL As String = IIf(LCase(strHostName).Contains("cyletec.co.in"), "https://", "http://")
+        Dim strRootURL As String = IIf(New Uri("http://" & strHostName).IsLoopback, "http://", "https://")
         Dim strURL As String = strRootURL & strHostName & "/Client/ChangePassword.aspx" & "?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&OldPwd=" & HttpUtility.UrlEncode(txtOldPassword.Text) & "&NewPwd=" & HttpUtility.UrlEncode(txtNewPassword1.Text)
 
         Dim response As WebResponse = System.Net.WebRequest.Create(New System.Uri(strURL)).GetResponse
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream)
         Dim sHPage As String = sr.ReadToEnd
+        response.Close()
 
         If sHPage = "Existing Password is incorrect. Please retry" Then
             MsgBox(sHPage, MsgBoxStyle.Information)
@@ -140,11 +141,12 @@ L1:
         SetKeyValue("Software\JalviDex\CyleTec", "SMSHostName", strHostName)
         Me.Cursor = Cursors.WaitCursor
 
-        Dim strRootURL As String = IIf(LCase(strHostName).Contains("cyletec.co.in"), "https://", "http://")
+        Dim strRootURL As String = IIf(New Uri("http://" & strHostName).IsLoopback, "http://", "https://")
         strURL = strRootURL & strHostName & "/sms.aspx?ID=" & HttpUtility.UrlEncode(txtUserID.Text) & "&Pwd=" & HttpUtility.UrlEncode(txtPassword.Text)
         Dim response As WebResponse = System.Net.WebRequest.Create(New System.Uri(strURL)).GetResponse
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream)
         Dim sHPage As String = sr.ReadToEnd
+        response.Close()
         If Not IsNumeric(sHPage) Then
             MsgBox(sHPage, MsgBoxStyle.Information)
             txtPassword.Focus()
@@ -204,11 +206,12 @@ L1:
         IsDynamicSenderID = False
 
         Dim strURL As String
-        Dim strRootURL As String = IIf(LCase(strHostName).Contains("cyletec.co.in"), "https://", "http://")
+        Dim strRootURL As String = IIf(New Uri("http://" & strHostName).IsLoopback, "http://", "https://")
         strURL = strRootURL & strHostName & "/sms.aspx" & "?ID=" & HttpUtility.UrlEncode(strUserID) & "&Pwd=" & HttpUtility.UrlEncode(strPassword) & "&IsDynamicSenderID=CHECK"
         Dim response As WebResponse = System.Net.WebRequest.Create(New System.Uri(strURL)).GetResponse
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream)
         Dim sHPage As String = sr.ReadToEnd
+        response.Close()
         If sHPage = "1" Then
             IsDynamicSenderID = True
         End If
