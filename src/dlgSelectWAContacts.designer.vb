@@ -180,6 +180,7 @@ Partial Class dlgSelectWAContacts
         Me.Controls.Add(Me.btnSubmit)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "dlgSelectWAContacts"

@@ -62,6 +62,8 @@ Public Class dlgSelectWAContacts
 
     Private Sub txtContacts_TextChanged(sender As Object, e As EventArgs) Handles txtContacts.TextChanged
         Dim oCells As DataGridViewCell
+        ' Nothing to search or highlight before the chats are listed, or when there are none.
+        If dgvContacts.Rows.Count = 0 Then Exit Sub
         ' Clears the previous highlight first, so only one matching cell stays yellow across both
         ' search boxes.
         dgvContacts.Rows(SearchRowIndex).Cells(SearchColIndex).Style.BackColor = System.Drawing.Color.White
@@ -89,6 +91,7 @@ Public Class dlgSelectWAContacts
 
     Private Sub txtPhoneNo_TextChanged(sender As Object, e As EventArgs) Handles txtPhoneNo.TextChanged
         Dim oCells As DataGridViewCell
+        If dgvContacts.Rows.Count = 0 Then Exit Sub
         dgvContacts.Rows(SearchRowIndex).Cells(SearchColIndex).Style.BackColor = System.Drawing.Color.White
 
         If txtPhoneNo.Text <> "" Then

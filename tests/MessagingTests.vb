@@ -120,6 +120,31 @@ Public Class MessagingTests
             Assert.Equal("Mobile numbers selection Cancelled...", form.lblProcessStatus.Text)
             Assert.True(form.btnSubmit.Enabled)
             Assert.Equal(2, s.Messages().Count)
+            form.Dispose()
+
+            ' A messaging API with no chats: the searches find nothing to highlight.
+            Dim strEmptyUrl As String = "http://localhost:" & Session.FreePort() & "/"
+            Using empty As New MessagingApi.MessagingApiServer(New Uri(strEmptyUrl).Port, Path.GetTempFileName())
+                empty.Start()
+                Using client As New Net.WebClient()
+                    client.UploadString(strEmptyUrl & "scan", "")
+                End Using
+                RegAccess.SetKeyValue("Software\Contoso Traders\BusinessSMS", "WAProAPIBaseUrl", strEmptyUrl)
+                form = s.SendForm()
+                form.txtMsgText.Text = "New stock arrived."
+                s.Expect(Sub(f)
+                             Dim dlg = CType(f, dlgSelectWAContacts)
+                             Session.Poll(f, Function() dlg.lblTitle.Text = "Select Contact(s)")
+                             f.Invoke(Sub()
+                                          dlg.txtContacts.Text = "vik"
+                                          dlg.txtPhoneNo.Text = "98765"
+                                          dlg.btnRemoveAttachment.PerformClick()
+                                      End Sub)
+                         End Sub)
+                form.btnSubmit.PerformClick()
+                Assert.Equal("Mobile numbers selection Cancelled...", form.lblProcessStatus.Text)
+                Assert.Empty(s.Seen)
+            End Using
         End Using
     End Sub
 
