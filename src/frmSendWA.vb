@@ -294,6 +294,7 @@ L1:
     Private Sub lstColList_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles lstColList.MouseDoubleClick
         ' Inserts a reference such as "_#C#_" at the cursor. Only the text before the first "-" of
         ' the list item is used, so a header containing "-" still yields the bare letter.
+        If lstColList.SelectedItem Is Nothing Then Exit Sub
         txtMsgText.SelectedText = "_#" & lstColList.SelectedItem.ToString.Split("-")(0).Trim & "#_"
         txtMsgText.Focus()
     End Sub
@@ -350,9 +351,10 @@ L1:
 L0:
         Exit Function
 L1:
-        ' Error 91 marks the reference as wrong and goes on with the next one. The flag stays set
-        ' for later rows of the run; only blnIgnoreWrongColRef stops repeat prompts.
-        If Err.Number = 91 Then
+        ' Error 91 (no cell) or Excel's 1004 (no such column) marks the reference as wrong and goes
+        ' on with the next one. The flag stays set for later rows of the run; only
+        ' blnIgnoreWrongColRef stops repeat prompts.
+        If Err.Number = 91 Or Err.Number = 1004 Then
             blnWrongColRefDetected = True
             Resume Next
         End If
@@ -470,6 +472,8 @@ L1:
                 ' are refused in those modes.
                 If intColRefInMsgTextCount > 0 Then
                     MsgBox("Please remove variables (excel field reference) From MsgText. Not way to map variable values for selected numbers.", MsgBoxStyle.Exclamation, "Correct Msg Text")
+                    btnSubmit.Enabled = True
+                    btnStop.Enabled = False
                     Exit Sub
                 End If
 
@@ -524,7 +528,9 @@ L2:
 
         If ProgressBar1.Maximum > WARNING_IF_NOS_MORE_THAN Then
             If MsgBox("Beaware! Bulk Submission to numbers, may lead to blocking your number..!! Proceed ?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
-                Exit Sub
+                btnSubmit.Enabled = True
+                btnStop.Enabled = False
+                GoTo L0
             End If
         End If
 
@@ -567,6 +573,8 @@ L1:
                 If blnWrongColRefDetected And Not blnIgnoreWrongColRef Then
                     If MsgBox("Wrong Column Reference Detected, Continue with Submit?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical) = MsgBoxResult.No Then
                         Me.Cursor = Cursors.Default
+                        SetControlPropertyValue(btnSubmit, "Enabled", True)
+                        SetControlPropertyValue(btnStop, "Enabled", False)
                         Exit Sub
                     Else
                         blnIgnoreWrongColRef = True
@@ -611,7 +619,9 @@ L1:
 
         If strUserSelectedMobileNos.Split(",").Length > WARNING_IF_NOS_MORE_THAN Then
             If MsgBox("Beaware! Bulk Submission to numbers, may lead to blocking your number..!! Proceed ?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
-                Exit Sub
+                btnSubmit.Enabled = True
+                btnStop.Enabled = False
+                GoTo L0
             End If
         End If
 
@@ -733,6 +743,7 @@ L1:
         Dim myreader As OleDbDataReader
 
         strTemplateName = InputBox("Template Name", "Add Template", cboTemplate.Text)
+        If strTemplateName = "" Then Exit Sub
         If cnTemplateDB.State = ConnectionState.Closed Then
             cnTemplateDB.Open()
         End If
@@ -871,6 +882,7 @@ L1:
             End If
         Next
         frmSmsPreview.ShowDialog()
+        frmSmsPreview.Dispose()
 L0:
         Me.Cursor = Cursors.Default
         Exit Sub

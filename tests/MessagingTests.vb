@@ -307,8 +307,8 @@ Public Class MessagingTests
             s.Expect(s.Reply(DialogResult.OK))
             form.btnSubmit.PerformClick()
             Assert.StartsWith("Please remove variables (excel field reference) From MsgText.", s.Seen.Last())
-            form.btnStop.PerformClick()
             Assert.True(form.btnSubmit.Enabled)
+            Assert.False(form.btnStop.Enabled)
 
             form.txtMobileNos.Text = ""
             form.optFromUserEntered.Checked = True
@@ -336,6 +336,9 @@ Public Class MessagingTests
             s.Expect(s.Reply(DialogResult.No))
             form.btnSubmit.PerformClick()
             Assert.Equal("Beaware! Bulk Submission to numbers, may lead to blocking your number..!! Proceed ?", s.Seen.Last())
+            Assert.True(form.btnSubmit.Enabled)
+            Assert.False(form.btnStop.Enabled)
+            Assert.Equal(Cursors.Default, form.Cursor)
             Threading.Thread.Sleep(22000)
             Assert.Empty(s.Messages())
             Assert.DoesNotContain(s.Seen, Function(t) t.StartsWith("Unexpected"))

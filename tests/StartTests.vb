@@ -41,8 +41,11 @@ Public Class StartTests
             form.chkColHeaders.Checked = True
             form.txtMsgText.Text = "Dear , thanks"
             form.txtMsgText.SelectionStart = 5
+            Dim doubleClick = Sub() GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.lstColList, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+            doubleClick()
+            Assert.Equal("Dear , thanks", form.txtMsgText.Text)
             form.lstColList.SelectedIndex = 0
-            GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.lstColList, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+            doubleClick()
             Assert.Equal("Dear _#A#_, thanks", form.txtMsgText.Text)
             Session.Press(form.txtMsgText, Keys.Back, ChrW(8))
             Assert.Equal("Dear , thanks", form.txtMsgText.Text)
@@ -55,6 +58,10 @@ Public Class StartTests
         Using s As New Session()
             Dim form As frmSendWA = s.SendForm()
             form.txtMsgText.Text = "Dear _#A#_, please pay _#C#_."
+            Dim intTemplates As Integer = form.cboTemplate.Items.Count
+            s.Expect(s.Reply(DialogResult.Cancel))
+            form.btnSaveTemplate.PerformClick()
+            Assert.Equal(intTemplates, form.cboTemplate.Items.Count)
             s.Expect(s.Type(strName))
             form.btnSaveTemplate.PerformClick()
             Assert.Equal("Template Added Successfully.", form.lblProcessStatus.Text)
@@ -73,7 +80,7 @@ Public Class StartTests
             again.btnDeleteTemplate.PerformClick()
             Assert.Equal("Template Deleted Successfully.", again.lblProcessStatus.Text)
             Assert.DoesNotContain(strName, again.cboTemplate.Items.Cast(Of String)())
-            Assert.Equal({"Add Template", "Add Template"}, s.Seen)
+            Assert.Equal({"Add Template", "Add Template", "Add Template"}, s.Seen)
         End Using
     End Sub
 
