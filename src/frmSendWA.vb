@@ -39,13 +39,9 @@ Public Class frmSendWA
     Dim blnWorking As Boolean
 
     'VARIABLES FOR MAINTAINING LIST OF BULK SMS ENTRIES
-    Dim strBulkNos() As String
-    Dim intBulkNosCount() As Integer
-    Dim intBulkValidNosRowIndex(100, 0) As Integer '1 for Sheets , for Cells
     Dim strSMSText As String
     Dim intSubmitNosCount As Integer
     Dim intValidNosCount As Integer
-    Dim blnMessageSubmitted As Boolean
     Dim blnWrongColRefDetected As Boolean = False
     Dim blnIgnoreWrongColRef As Boolean = False
     Dim strMobileColNo As String
@@ -72,14 +68,11 @@ Public Class frmSendWA
     ''' </summary>
     Private Sub SetControlPropertyValue(ByVal oControl As Control, ByVal propName As String, ByVal propValue As Object)
         If oControl.InvokeRequired Then
-            Dim x As New SetControlValueCallback(AddressOf SetControlPropertyValue)
-            Dim parameters As Object() = {oControl, propName, propValue}
-            oControl.Invoke(x, parameters)
+            oControl.Invoke(New SetControlValueCallback(AddressOf SetControlPropertyValue), oControl, propName, propValue)
         Else
-            Dim arrProperties As System.Reflection.PropertyInfo() = oControl.GetType.GetProperties()
-            For Each item2 As PropertyInfo In arrProperties
-                If item2.Name.ToUpper = propName.ToUpper Then
-                    item2.SetValue(oControl, propValue, Nothing)
+            For Each propInfo As PropertyInfo In oControl.GetType.GetProperties()
+                If propInfo.Name.ToUpper = propName.ToUpper Then
+                    propInfo.SetValue(oControl, propValue, Nothing)
                 End If
             Next
         End If
@@ -113,8 +106,8 @@ Public Class frmSendWA
         txtSignature.Text = RegAccess.GetKeyValue("Software\Contoso Traders\BusinessSMS", "WASendSMSSignature")
 
         'Check if already connected
-        Dim strWaProGetConnectionResp = WAProAPI.APIMethods.GetConnectionState()
-        If strWaProGetConnectionResp.connected Then
+        Dim waConnectionResp = WAProAPI.APIMethods.GetConnectionState()
+        If waConnectionResp.connected Then
             BlnIsWAConnected = True
             btnConnect.Image = My.Resources.Connected
             btnConnect.Text = "C&onnected to Messaging API"
@@ -166,7 +159,7 @@ Public Class frmSendWA
         Exit Sub
 L0:
         ReportError()
-        LogError("frmSendWA - frmSendSMS_Load")
+        LogError("frmSendWA - frmSendWA_Load")
         Resume Next
     End Sub
 
@@ -181,7 +174,7 @@ L0:
     Protected Sub PopulateRowHeadersList()
         Dim strListItemText As String
         Dim intLoopVar As Integer
-        Dim firstRow As String = SmsActiveSheet.UsedRange.Row
+        Dim firstRow As Integer = SmsActiveSheet.UsedRange.Row
 
         ' Both bounds stay 0 until Load has read the used range.
         If intStartCol = 0 Or intEndCol = 0 Then
@@ -364,7 +357,6 @@ L1:
     End Function
     Private Sub txtMsgText_KeyDown(sender As Object, e As KeyEventArgs) Handles txtMsgText.KeyDown
         On Error Resume Next
-        Dim intTempVar As Integer
         Dim intCursorPos As Integer
         If e.KeyCode = Keys.Back Then
             ' With the cursor before position 4, the Substring calls below would have no room to
@@ -417,7 +409,7 @@ L1:
 
         ' A column is needed only when numbers come from the sheet. History and typed lists ignore
         ' it.
-        If (optSubmitToSelection.Checked Or optSubmitToAll.Checked) And String.IsNullOrEmpty(cboMobileColNo.Text.ToString()) Then
+        If (optSubmitToSelection.Checked Or optSubmitToAll.Checked) And String.IsNullOrEmpty(cboMobileColNo.Text) Then
             MsgBox("Please Enter Mobile No. Column.", MsgBoxStyle.Exclamation, "WA Excel Plugin - Error")
             Exit Sub
         End If
@@ -427,7 +419,7 @@ L1:
         lblErrorMsg.Visible = False
         blnWorking = True
 
-        If Not String.IsNullOrEmpty(cboMobileColNo.Text.ToString()) Then
+        If Not String.IsNullOrEmpty(cboMobileColNo.Text) Then
             intMobileNoColNo = XlColStrToNum(cboMobileColNo.Text)
         End If
 
@@ -449,7 +441,7 @@ L1:
             intNosColEndRow = intNosColStartRow + selection.Rows.Count - 1
         End If
 
-        If Not String.IsNullOrEmpty(cboMobileColNo.Text.ToString()) Then
+        If Not String.IsNullOrEmpty(cboMobileColNo.Text) Then
             ' Rewrites the fill of the number column from the first used row down to the end row.
             ' Marks from an earlier run are overwritten before new ones are set.
             SmsActiveSheet.Range(cboMobileColNo.Text & SmsActiveSheet.UsedRange.Row.ToString(), cboMobileColNo.Text & intNosColEndRow.ToString()).Interior.ColorIndex = 0
@@ -703,7 +695,7 @@ L1:
         strSql = "SELECT TemplateText, DltTemplateId FROM Template WHERE TemplateName= @TemplateName"
         Dim cmd As OleDbCommand
         Dim myreader As OleDbDataReader
-        Dim intVal As String
+        Dim intDltTmplIdOrdinal As Integer
         If cnTemplateDB.State = ConnectionState.Closed Then
             cnTemplateDB.Open()
         End If
@@ -716,8 +708,8 @@ L1:
         While myreader.Read()
             txtMsgText.Text = myreader.GetString(0)
             'manage column missing issue
-            intVal = myreader.GetOrdinal("DltTemplateId")
-            If myreader.IsDBNull(intVal) Then
+            intDltTmplIdOrdinal = myreader.GetOrdinal("DltTemplateId")
+            If myreader.IsDBNull(intDltTmplIdOrdinal) Then
                 txtDltTmplId.Text = String.Empty
             Else
                 txtDltTmplId.Text = myreader.GetString(1)
@@ -932,8 +924,8 @@ L1:
     Private Sub btnConnect_Click(sender As Object, e As EventArgs) Handles btnConnect.Click
         lblProcessStatus.Text = "Checking connection to WAPro-API..."
         Me.Cursor = Cursors.WaitCursor
-        Dim strWaProGetConnectionResp = WAProAPI.APIMethods.GetConnectionState()
-        If Not strWaProGetConnectionResp.connected Then
+        Dim waConnectionResp = WAProAPI.APIMethods.GetConnectionState()
+        If Not waConnectionResp.connected Then
             Dim frmWpQRCode As dlgScanQRCode = New dlgScanQRCode()
             Dim dlgResp = frmWpQRCode.ShowDialog()
             ' OK from the QR-code dialog is taken to mean the session is now connected.
@@ -983,10 +975,8 @@ L1:
         LogError("SubmitWAMsg :Started")
         Dim dtStartProc As Date = Now()
         Dim strDuration As String = ""
-        Dim strResp As WAProAPI.TxnRespWithSendMessageDtls
+        Dim waSendMsgResp As WAProAPI.TxnRespWithSendMessageDtls
 
-        If Debugger.IsAttached Then
-        End If
         Try
             If lblAttachment.Text = "No Attachment" Then
                 Dim sendMsgJson As WAProAPI.SendTextMsgJson = New WAProAPI.SendTextMsgJson()
@@ -997,18 +987,17 @@ L1:
                     ' references in it stay unreplaced.
                     sendMsgJson.text = txtMsgText.Text
                 End If
-                strResp = Await WAProAPI.APIMethods.SendTextMessageAsync(strMobileNo, sendMsgJson)
+                waSendMsgResp = Await WAProAPI.APIMethods.SendTextMessageAsync(strMobileNo, sendMsgJson)
 
             Else
-                Dim sendMdiaJson As WAProAPI.SendMediaMsgJson = New WAProAPI.SendMediaMsgJson()
+                Dim sendMediaJson As WAProAPI.SendMediaMsgJson = New WAProAPI.SendMediaMsgJson()
                 ' The whole file is read and encoded again for every recipient. The MIME type
                 ' comes from the file name extension.
-                sendMdiaJson.base64data = Convert.ToBase64String(System.IO.File.ReadAllBytes(lblAttachment.Text))
-                sendMdiaJson.mimeType = MimeMapping.GetMimeMapping(Path.GetFileName(lblAttachment.Text))
-                Dim fileName As String = System.IO.Path.GetFileName(lblAttachment.Text)
-                sendMdiaJson.caption = strTextMsg
-                sendMdiaJson.filename = fileName
-                strResp = Await WAProAPI.APIMethods.SendMediaMessageAsync(strMobileNo, sendMdiaJson)
+                sendMediaJson.base64data = Convert.ToBase64String(System.IO.File.ReadAllBytes(lblAttachment.Text))
+                sendMediaJson.mimeType = MimeMapping.GetMimeMapping(Path.GetFileName(lblAttachment.Text))
+                sendMediaJson.caption = strTextMsg
+                sendMediaJson.filename = Path.GetFileName(lblAttachment.Text)
+                waSendMsgResp = Await WAProAPI.APIMethods.SendMediaMessageAsync(strMobileNo, sendMediaJson)
 
             End If
             strDuration = (Now() - dtStartProc).TotalMilliseconds.ToString()
@@ -1016,13 +1005,13 @@ L1:
             strDuration = (Now() - dtStartProc).TotalMilliseconds.ToString()
             LogError("frmSendWA - SubmitWAMsg total duration " + strDuration + " Milliseconds." + ex.Message & vbCrLf & ex.StackTrace)
             ReportError()
-            strResp = New WAProAPI.TxnRespWithSendMessageDtls()
-            strResp.success = False
-            strResp.Error = New WAProAPI.ResponseError()
-            strResp.Error.message = ex.Message
+            waSendMsgResp = New WAProAPI.TxnRespWithSendMessageDtls()
+            waSendMsgResp.success = False
+            waSendMsgResp.Error = New WAProAPI.ResponseError()
+            waSendMsgResp.Error.message = ex.Message
         End Try
         LogError("SubmitWAMsg :Completed. total duration " + strDuration + " Milliseconds")
-        Return strResp
+        Return waSendMsgResp
     End Function
 
     ''' <summary>
