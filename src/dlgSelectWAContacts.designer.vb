@@ -32,7 +32,7 @@ Partial Class dlgSelectWAContacts
         Me.lblTitle = New System.Windows.Forms.Label()
         Me.txtContacts = New System.Windows.Forms.TextBox()
         Me.txtPhoneNo = New System.Windows.Forms.TextBox()
-        Me.btnRemoveAttachment = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
         Me.btnSubmit = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         CType(Me.dgvContacts, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -125,20 +125,20 @@ Partial Class dlgSelectWAContacts
         Me.txtPhoneNo.Size = New System.Drawing.Size(175, 16)
         Me.txtPhoneNo.TabIndex = 38
         '
-        'btnRemoveAttachment
+        'btnCancel
         '
-        Me.btnRemoveAttachment.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.btnRemoveAttachment.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnRemoveAttachment.Image = My.Resources.Delete
-        Me.btnRemoveAttachment.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.btnRemoveAttachment.Location = New System.Drawing.Point(355, 437)
-        Me.btnRemoveAttachment.Margin = New System.Windows.Forms.Padding(4)
-        Me.btnRemoveAttachment.Name = "btnRemoveAttachment"
-        Me.btnRemoveAttachment.Size = New System.Drawing.Size(99, 36)
-        Me.btnRemoveAttachment.TabIndex = 36
-        Me.btnRemoveAttachment.Text = "&Cancel"
-        Me.btnRemoveAttachment.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.btnRemoveAttachment.UseVisualStyleBackColor = True
+        Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btnCancel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCancel.Image = My.Resources.Delete
+        Me.btnCancel.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnCancel.Location = New System.Drawing.Point(355, 437)
+        Me.btnCancel.Margin = New System.Windows.Forms.Padding(4)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(99, 36)
+        Me.btnCancel.TabIndex = 36
+        Me.btnCancel.Text = "&Cancel"
+        Me.btnCancel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnCancel.UseVisualStyleBackColor = True
         '
         'btnSubmit
         '
@@ -174,7 +174,7 @@ Partial Class dlgSelectWAContacts
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.txtPhoneNo)
         Me.Controls.Add(Me.txtContacts)
-        Me.Controls.Add(Me.btnRemoveAttachment)
+        Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.lblTitle)
         Me.Controls.Add(Me.dgvContacts)
         Me.Controls.Add(Me.btnSubmit)
@@ -193,7 +193,7 @@ Partial Class dlgSelectWAContacts
     Friend WithEvents btnSubmit As System.Windows.Forms.Button
     Friend WithEvents dgvContacts As System.Windows.Forms.DataGridView
     Friend WithEvents lblTitle As System.Windows.Forms.Label
-    Friend WithEvents btnRemoveAttachment As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents GroupImg As System.Windows.Forms.DataGridViewImageColumn
     Friend WithEvents isGroup As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents contactName As System.Windows.Forms.DataGridViewTextBoxColumn

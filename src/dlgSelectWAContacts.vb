@@ -42,7 +42,7 @@ Public Class dlgSelectWAContacts
 
 
     End Sub
-    Private Sub btnRemoveAttachment_Click(sender As Object, e As EventArgs) Handles btnRemoveAttachment.Click
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         ' Setting DialogResult closes a modal dialog.
         Me.DialogResult = DialogResult.Cancel
 

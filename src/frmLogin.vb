@@ -197,7 +197,7 @@ L1:
         frChangePasswrod.Visible = False
         frLogin.Visible = True
     End Sub
-    Private Sub btnGetLog_Disposed(sender As Object, e As EventArgs) Handles btnProceed.Disposed
+    Private Sub btnProceed_Disposed(sender As Object, e As EventArgs) Handles btnProceed.Disposed
         frmLoginInstance = Nothing
     End Sub
 

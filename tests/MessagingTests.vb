@@ -1,8 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' The send form against the messaging API stand-in (jobs 10 to 18) and the refusals and failures
-''' those jobs rest on. Every submission waits the form's own 20-second pause before its first send.
+''' The send form against the messaging API stand-in, and the refusals and failures its sends
+''' rest on. Every submission waits the form's own 20-second pause before its first send.
 ''' </summary>
 Public Class MessagingTests
 
@@ -114,7 +114,7 @@ Public Class MessagingTests
 
             s.Expect(Sub(f)
                          Session.Poll(f, Function() CType(f, dlgSelectWAContacts).dgvContacts.Rows.Count = 3)
-                         f.Invoke(Sub() CType(f, dlgSelectWAContacts).btnRemoveAttachment.PerformClick())
+                         f.Invoke(Sub() CType(f, dlgSelectWAContacts).btnCancel.PerformClick())
                      End Sub)
             form.btnSubmit.PerformClick()
             Assert.Equal("Mobile numbers selection Cancelled...", form.lblProcessStatus.Text)
@@ -138,7 +138,7 @@ Public Class MessagingTests
                              f.Invoke(Sub()
                                           dlg.txtContacts.Text = "vik"
                                           dlg.txtPhoneNo.Text = "98765"
-                                          dlg.btnRemoveAttachment.PerformClick()
+                                          dlg.btnCancel.PerformClick()
                                       End Sub)
                          End Sub)
                 form.btnSubmit.PerformClick()
