@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The login window as the ribbon's SMS button opens it, against the SMS website stand-in (jobs 1 to 6).
+''' The login window as the ribbon's SMS button opens it, against the SMS website stand-in.
 ''' </summary>
 Public Class LoginTests
     Private Const Key As String = "Software\JalviDex\CyleTec"

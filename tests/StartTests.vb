@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The start, and the send form's sheet, message box and template jobs (0, 8, 9, 19, 20).
+''' The start, and the send form's sheet, message box and templates.
 ''' </summary>
 Public Class StartTests
 
